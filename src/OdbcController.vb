@@ -52,8 +52,9 @@ Public Class OdbcController
             odcSELECT_CMD.CommandText = strSQL
             odaMATRIX.SelectCommand = odcSELECT_CMD
             '整形したテーブルを設定する
-            rtn = New System.Data.DataTable
-            odaMATRIX.Fill(rtn)
+            Dim objTable As New System.Data.DataTable
+            odaMATRIX.Fill(objTable)
+            rtn = objTable
 
         Catch ex As Exception
             'エラー処理
@@ -92,8 +93,9 @@ Public Class OdbcController
             odcSELECT_CMD.CommandText = objMatrixSQL.gfnc_strMatrixSQL
             odaMATRIX.SelectCommand = odcSELECT_CMD
             '整形したテーブルを設定する
-            rtn = New System.Data.DataTable
-            odaMATRIX.Fill(rtn)
+            Dim objTable As New System.Data.DataTable
+            odaMATRIX.Fill(objTable)
+            rtn = objTable
 
         Catch ex As Exception
             'エラー処理
