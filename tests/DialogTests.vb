@@ -61,9 +61,8 @@ Public Class DialogTests
             Cancel(Of frmConnectSelector)())
 
         Assert.Equal("It's | DSN=It's", strShown(0))
-        Dim objRows As DataTable = Sql(f_strFileName, "SELECT CONNECTIONID, CONNECTIONNAME, CONNECTSTRING FROM DATABASECONNECTIONMASTER ORDER BY CONNECTIONID")
         Assert.Equal({"1 Edited DSN=Edited", "2 Second DSN=Second"},
-                     objRows.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+                     Rows(Sql(f_strFileName, "SELECT CONNECTIONID, CONNECTIONNAME, CONNECTSTRING FROM DATABASECONNECTIONMASTER ORDER BY CONNECTIONID")))
     End Sub
 
     <Fact>

@@ -21,6 +21,11 @@ Module Helpers
         Return objTable
     End Function
 
+    ' Each row of objTable as its values joined by spaces.
+    Function Rows(ByVal objTable As DataTable) As String()
+        Return objTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray()
+    End Function
+
     ' A new SQLite file holding T(K1, K2, M, V), and its ODBC connection string.
     Function NewDataFile() As String
         Dim strFile As String = IO.Path.GetTempFileName()

@@ -1,9 +1,5 @@
 Public Class OdbcControllerTests
 
-    Private Shared Function Rows(ByVal objTable As DataTable) As String()
-        Return objTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray()
-    End Function
-
     <Fact>
     Public Sub Query_GivesTheRows_OrNothingWhenTheStatementFails()
         Dim objController As New OdbcController(NewDataFile())
