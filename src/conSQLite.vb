@@ -20,15 +20,14 @@ Class conSQLite
     '関数名:gfnc_getDataTable
     '機能　:SQLの結果をDataTableで取得する
     Public Function gfnc_getDataTable(ByVal strSQL As String) As DataTable
-        ' Nothing when the query fails or finds no row; the registration form saves with INSERT
-        ' only on Nothing.
+        ' Nothing when the query fails; a query that finds no row returns an empty table.
         Dim rtn As System.Data.DataTable = Nothing
 
         Try
             Dim objTable As New System.Data.DataTable
             Dim objAdapter As New System.Data.SQLite.SQLiteDataAdapter(strSQL, m_objConnection)
             objAdapter.Fill(objTable)
-            If objTable.Rows.Count > 0 Then rtn = objTable
+            rtn = objTable
 
         Catch ex As Exception
             'エラー処理

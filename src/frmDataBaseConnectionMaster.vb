@@ -216,15 +216,17 @@ Public Class frmDataBaseConnectionMaster
         ' MAX(CONNECTIONID) through a separate connection outside that transaction.
         Try
 
-            ' Only a Nothing result from the existence query selects the INSERT. Any returned
-            ' table, even one with no rows, selects the UPDATE.
+            ' A failed existence query or one with no rows selects the INSERT; a row selects the
+            ' UPDATE.
             Dim strSQL As String = ""
+            Dim objRec As DataTable
 
             '----- オープン -----
             f_objSQLite = New conSQLite(f_strFileName, "YOUR_DB_PASSWORD", True)
 
             '----- 存在チェック -----
-            If f_objSQLite.gfnc_getDataTable(mfnc_sqlGetDataBaseConnectionMaster()) Is Nothing Then
+            objRec = f_objSQLite.gfnc_getDataTable(mfnc_sqlGetDataBaseConnectionMaster())
+            If objRec Is Nothing OrElse objRec.Rows.Count = 0 Then
 
                 ' 追加作成
                 strSQL = mfnc_sqlInsDataBaseConnectionMaster()
