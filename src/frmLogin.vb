@@ -7,7 +7,8 @@ Public Class frmLogin
     'フォームロード処理
     Private Sub frmLogin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Hidden while settings are read; the form closes without showing when reading fails.
+        ' Hidden while settings are read; the form closes without showing when reading fails
+        ' or no entry is needed.
         Me.Hide()
         'ファイルにアクセスするオブジェクトを生成して更に選択された結果を取得する
         If mfnc_blnSetConnectItem() Then
@@ -41,9 +42,13 @@ Public Class frmLogin
                     f_strViewConnectString = dtbCONNECTION.Rows(0).Item(3).ToString
                     '置換文字列があるかチェックし無ければそのまま返す
                     If InStr(f_strConnectString, "[", CompareMethod.Binary) = 0 Then
-                        ' With no placeholder the stored string is used as is, and the form closes
-                        ' before it is shown.
-                        Me.Close()
+                        ' With no placeholder the stored string is used as is: the login completes
+                        ' here, and False has Load close the form before it is shown. DialogResult
+                        ' ends the dialog also under Mono, where a Close during Load does not.
+                        f_strViewConnectString = f_strConnectionName & " : " & f_strViewConnectString
+                        f_blnLogin = True
+                        Me.DialogResult = DialogResult.OK
+                        Return False
                     Else
                         '置換用の文字列格納
                         Dim strREPLACE As String = ""

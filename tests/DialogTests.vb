@@ -69,6 +69,7 @@ Public Class DialogTests
     Public Sub LogIn_FillsThePlaceholders_AndQueriesRunOnThatConnection()
         Dim strData As String = NewDataFile()
         Sql(f_strFileName, "INSERT INTO DATABASECONNECTIONMASTER VALUES (1, 'Local', '', @p0, '[User]@data')", strData & ";UID=[User:sa];PWD=[Password]")
+        Sql(f_strFileName, "INSERT INTO DATABASECONNECTIONMASTER VALUES (2, 'Plain', '', @p0, 'data')", strData)
         Dim strLines As String = ""
         Dim strRefused As String = ""
         Dim objController As OdbcController = Nothing
@@ -108,6 +109,10 @@ Public Class DialogTests
         Run(Sub() objController = New OdbcController(False),
             Pick(2, 1, True), Cancel(Of frmLogin)(), Cancel(Of frmConnectSelector)())
         Assert.Equal("", objController.ViewConnectString)
+
+        ' A connection string with no placeholder logs in at once.
+        Run(Sub() objController = New OdbcController(False), Pick(3, 2, True))
+        Assert.Equal("Plain : data", objController.ViewConnectString)
     End Sub
 
 End Class
