@@ -42,13 +42,18 @@ Public Class OdbcController
             Dim odaMATRIX As New System.Data.Odbc.OdbcDataAdapter
             Dim odcSELECT_CMD As New System.Data.Odbc.OdbcCommand
 
-            ' Each query replaces m_objConnection and leaves it open, because transactions and
-            ' gnfc_blnExecute reuse this latest connection. A query must therefore run before
-            ' a transaction can begin.
-            m_objConnection = New System.Data.Odbc.OdbcConnection
-            m_objConnection.ConnectionString = f_strConnectString
-            m_objConnection.Open()
+            ' Outside a transaction each query closes the last connection and opens a new one,
+            ' left open because transactions and gnfc_blnExecute reuse it. A query must
+            ' therefore run before a transaction can begin; within one, queries run on its
+            ' connection.
+            If m_objTransaction Is Nothing Then
+                If Not m_objConnection Is Nothing Then m_objConnection.Close()
+                m_objConnection = New System.Data.Odbc.OdbcConnection
+                m_objConnection.ConnectionString = f_strConnectString
+                m_objConnection.Open()
+            End If
             odcSELECT_CMD.Connection = m_objConnection
+            odcSELECT_CMD.Transaction = m_objTransaction
             odcSELECT_CMD.CommandText = strSQL
             odaMATRIX.SelectCommand = odcSELECT_CMD
             '整形したテーブルを設定する
@@ -86,10 +91,14 @@ Public Class OdbcController
             Dim odaMATRIX As New System.Data.Odbc.OdbcDataAdapter
             Dim odcSELECT_CMD As New System.Data.Odbc.OdbcCommand
 
-            m_objConnection = New System.Data.Odbc.OdbcConnection
-            m_objConnection.ConnectionString = f_strConnectString
-            m_objConnection.Open()
+            If m_objTransaction Is Nothing Then
+                If Not m_objConnection Is Nothing Then m_objConnection.Close()
+                m_objConnection = New System.Data.Odbc.OdbcConnection
+                m_objConnection.ConnectionString = f_strConnectString
+                m_objConnection.Open()
+            End If
             odcSELECT_CMD.Connection = m_objConnection
+            odcSELECT_CMD.Transaction = m_objTransaction
             odcSELECT_CMD.CommandText = objMatrixSQL.gfnc_strMatrixSQL
             odaMATRIX.SelectCommand = odcSELECT_CMD
             '整形したテーブルを設定する
@@ -148,14 +157,14 @@ Public Class OdbcController
     Public Function gfnc_blnEndTransaction(ByVal blnCommit As Boolean) As Boolean
         Dim rtn As Boolean = False
         Try
-            ' m_objTransaction is not cleared afterwards, so a second call acts on a finished
-            ' transaction and returns False.
+            ' m_objTransaction is cleared afterwards, so a second call returns False.
             If Not m_objTransaction Is Nothing Then
                 If blnCommit = True Then
                     m_objTransaction.Commit()
                 Else
                     m_objTransaction.Rollback()
                 End If
+                m_objTransaction = Nothing
                 rtn = True
             End If
         Catch ex As Exception

@@ -22,7 +22,7 @@ Public Class OdbcControllerTests
     End Sub
 
     <Fact>
-    Public Sub Transaction_RollsBackOrCommitsTheExecutedStatement()
+    Public Sub Transaction_RollsBackOrCommitsTheExecutedStatement_AndQueriesRunInIt()
         Dim objController As New OdbcController(NewDataFile())
         Const strCount As String = "SELECT COUNT(*) FROM T WHERE K1 = 'z'"
         Const strInsert As String = "INSERT INTO T VALUES ('z', 3, 'a', 9)"
@@ -33,10 +33,12 @@ Public Class OdbcControllerTests
         objController.gfnc_objDataTable(strCount)
         Assert.True(objController.gfnc_blnBeginTransaction())
         Assert.True(objController.gnfc_blnExecute(strInsert))
+        Assert.Equal({"1"}, Rows(objController.gfnc_objDataTable(strCount)))
         Assert.True(objController.gfnc_blnEndTransaction(False))
         Assert.Equal({"0"}, Rows(objController.gfnc_objDataTable(strCount)))
 
         Assert.True(objController.gfnc_blnBeginTransaction())
+        objController.gfnc_objDataTable(strCount)
         Assert.True(objController.gnfc_blnExecute(strInsert))
         Assert.True(objController.gfnc_blnEndTransaction(True))
         Assert.False(objController.gfnc_blnEndTransaction(True))
