@@ -11,7 +11,7 @@ Public Class OdbcController
 
     '■変数定義
     Private m_objTransaction As System.Data.Odbc.OdbcTransaction               'トランザクションオブジェクト(アクセス無ノチェックも兼ねてます)
-    Private m_objConnection As System.Data.Odbc.OdbcConnection                 'コネクションオブジェクト(アクセス無ノチェックも兼ねてます)
+    Friend m_objConnection As System.Data.Odbc.OdbcConnection                  'コネクションオブジェクト(アクセス無ノチェックも兼ねてます)
 
     'クラス初期化
     Public Sub New(Optional ByVal blnErrorView As Boolean = False)

@@ -1,6 +1,7 @@
 ''' <summary>
-''' Builds crosstab SQL. Each distinct value of MatrixField in TableName becomes a column F_ plus
-''' that value, holding the chosen aggregate of ValueField, with one row per KeyFields combination.
+''' Builds crosstab SQL. Each distinct value of MatrixField in TableName becomes a column named for
+''' the aggregate and F_ plus that value, such as SUM(F_01), holding the chosen aggregate of
+''' ValueField, with one row per KeyFields combination.
 ''' Set every property before calling gfnc_strMatrixSQL.
 ''' </summary>
 Class clsMatrix
@@ -26,9 +27,10 @@ Class clsMatrix
     ' *************************************************************************************************
     Friend Function gfnc_strMatrixSQL() As String
         ' Example: key DEPT, MatrixField MON with values 01 and 02, value AMT, Sum. Branch 01
-        ' yields DEPT, SUM(AMT) F_01, 0 F_02, and branch 02 yields DEPT, 0 F_01, SUM(AMT) F_02.
-        ' The outer SUM per DEPT merges them into one row. A DEPT with no rows for a value gets 0
-        ' in that column, also under AVG, MAX and MIN.
+        ' yields DEPT, SUM(AMT) F_0, 0 F_1, and branch 02 yields DEPT, 0 F_0, SUM(AMT) F_1; the
+        ' inner names are numbered by position, so any value gives a valid name. The outer SUM
+        ' per DEPT merges them into one row, in columns 'SUM(F_01)' and 'SUM(F_02)'. A DEPT with
+        ' no rows for a value gets 0 in that column, also under AVG, MAX and MIN.
         Dim intMain As Integer
         Dim intSub As Integer
         Dim strRetValue As String = ""
@@ -59,7 +61,7 @@ Class clsMatrix
         For intMain = 0 To strSep.Length - 1
             ' The outer aggregate is always SUM because each cell has one computed branch and
             ' zeros in the others; only the alias text names the chosen method.
-            strRetValue += "        ,SUM(F_" & strSep(intMain) & ") '" & strSumKind & "(F_" & Replace(strSep(intMain), "'", "''") & ")'" & vbNewLine
+            strRetValue += "        ,SUM(F_" & intMain & ") '" & strSumKind & "(F_" & Replace(strSep(intMain), "'", "''") & ")'" & vbNewLine
 
         Next
 
@@ -85,11 +87,11 @@ Class clsMatrix
             For intSub = 0 To strSep.Length - 1
                 strMatrix += "                ,"
                 If intSub = intMain Then
-                    strMatrix += strSumKind & "(" & m_strValueField & ") F_" & strSep(intSub) & vbNewLine
+                    strMatrix += strSumKind & "(" & m_strValueField & ") F_" & intSub & vbNewLine
                 Else
                     ' Zero fillers give every branch the same columns in the same order, which
                     ' UNION ALL needs.
-                    strMatrix += "0               F_" & strSep(intSub) & vbNewLine
+                    strMatrix += "0               F_" & intSub & vbNewLine
                 End If
             Next
 
@@ -153,8 +155,9 @@ Class clsMatrix
         Dim strSep() As String = Nothing
         Dim strSQL As String = mfnc_sqlMatrixField()
 
-        ect = New OdbcController(f_strConnectString, True)
+        ect = New OdbcController(f_strConnectString, f_blnErrorView)
         tblData = ect.gfnc_objDataTable(strSQL)
+        ect.m_objConnection.Close()
         If Not tblData Is Nothing AndAlso tblData.Rows.Count > 0 Then
             For intIndex = 0 To tblData.Rows.Count - 1
                 ReDim Preserve strSep(intIndex)

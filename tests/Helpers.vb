@@ -30,7 +30,7 @@ Module Helpers
     Function NewDataFile() As String
         Dim strFile As String = IO.Path.GetTempFileName()
         Sql(strFile, "CREATE TABLE T (K1 TEXT, K2 INTEGER, M TEXT, V INTEGER);" &
-                     "INSERT INTO T VALUES ('x', 1, 'a', 1), ('x', 1, 'a', 2), ('x', 1, 'b', 5), ('y', 2, 'b', 7)")
+                     "INSERT INTO T VALUES ('x', 1, '2024-01', 1), ('x', 1, '2024-01', 2), ('x', 1, 'b c', 5), ('y', 2, 'b c', 7)")
         Return "Driver=SQLite3;Database=" & strFile
     End Function
 

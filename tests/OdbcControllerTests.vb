@@ -14,7 +14,7 @@ Public Class OdbcControllerTests
         Dim strKeys() As String = {"K1", "K2"}
 
         Dim objSum As DataTable = objController.gfnc_objMatrixDataTable("T", strKeys, "M", "V", OdbcController.numCalcType.Sum)
-        Assert.Equal({"K1", "K2", "SUM(F_a)", "SUM(F_b)"}, objSum.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
+        Assert.Equal({"K1", "K2", "SUM(F_2024-01)", "SUM(F_b c)"}, objSum.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
         Assert.Equal({"x 1 3 5", "y 2 0 7"}, Rows(objSum))
 
         Dim objCount As DataTable = objController.gfnc_objMatrixDataTable("T", strKeys, "M", "V", OdbcController.numCalcType.Count)
