@@ -20,6 +20,7 @@ Public Class OdbcController
         f_blnErrorView = blnErrorView
         Dim objdlg As New frmConnectSelector()
         objdlg.ShowDialog()
+        objdlg.Dispose()
     End Sub
 
     'クラス初期化(オーバーロード)

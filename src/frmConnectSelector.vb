@@ -55,6 +55,7 @@ Public Class frmConnectSelector
             If f_intConnectionID > 0 Then
                 Dim fLogin As New frmLogin
                 fLogin.ShowDialog()
+                fLogin.Dispose()
                 If f_blnLogin Then
                     f_blnLogin = False
                     Me.Close()
@@ -79,6 +80,7 @@ Public Class frmConnectSelector
         End Try
         Dim fNew As New frmDataBaseConnectionMaster
         fNew.ShowDialog()
+        fNew.Dispose()
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
