@@ -32,7 +32,7 @@ Public Class OdbcController
     End Sub
 
     '関数名:gfnc_objDataTable
-    '機能　:テーブルから該当レコードのMatrixDataTableを取得する
+    '機能　:SQLの結果をDataTableで取得する
     Public Function gfnc_objDataTable(ByVal strSQL As String) As DataTable
         ' Stays Nothing when any step fails. A query that matches nothing returns an empty
         ' table, not Nothing.
@@ -40,7 +40,7 @@ Public Class OdbcController
 
         Try
 
-            Dim odaMATRIX As New System.Data.Odbc.OdbcDataAdapter
+            Dim odaSELECT As New System.Data.Odbc.OdbcDataAdapter
             Dim odcSELECT_CMD As New System.Data.Odbc.OdbcCommand
 
             ' Outside a transaction each query closes the last connection and opens a new one,
@@ -56,10 +56,10 @@ Public Class OdbcController
             odcSELECT_CMD.Connection = m_objConnection
             odcSELECT_CMD.Transaction = m_objTransaction
             odcSELECT_CMD.CommandText = strSQL
-            odaMATRIX.SelectCommand = odcSELECT_CMD
+            odaSELECT.SelectCommand = odcSELECT_CMD
             '整形したテーブルを設定する
             Dim objTable As New System.Data.DataTable
-            odaMATRIX.Fill(objTable)
+            odaSELECT.Fill(objTable)
             rtn = objTable
 
         Catch ex As Exception
@@ -137,13 +137,13 @@ Public Class OdbcController
         Dim rtn As Boolean = False
 
         Try
-            Dim odcCOMMMAND As New System.Data.Odbc.OdbcCommand
-            odcCOMMMAND.Connection = m_objConnection
+            Dim odcCOMMAND As New System.Data.Odbc.OdbcCommand
+            odcCOMMAND.Connection = m_objConnection
             ' When no transaction was begun this is Nothing, and the command runs outside any
             ' transaction. False is the only sign of failure.
-            odcCOMMMAND.Transaction = m_objTransaction
-            odcCOMMMAND.CommandText = strSQL
-            odcCOMMMAND.ExecuteNonQuery()
+            odcCOMMAND.Transaction = m_objTransaction
+            odcCOMMAND.CommandText = strSQL
+            odcCOMMAND.ExecuteNonQuery()
             rtn = True
 
         Catch ex As Exception

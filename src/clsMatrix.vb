@@ -151,13 +151,13 @@ Class clsMatrix
     Private Function mfnc_strMatrixField() As String()
         Dim intIndex As Integer
         Dim tblData As DataTable
-        Dim ect As OdbcController
+        Dim objController As OdbcController
         Dim strSep() As String = Nothing
         Dim strSQL As String = mfnc_sqlMatrixField()
 
-        ect = New OdbcController(f_strConnectString, f_blnErrorView)
-        tblData = ect.gfnc_objDataTable(strSQL)
-        ect.m_objConnection.Close()
+        objController = New OdbcController(f_strConnectString, f_blnErrorView)
+        tblData = objController.gfnc_objDataTable(strSQL)
+        objController.m_objConnection.Close()
         If Not tblData Is Nothing AndAlso tblData.Rows.Count > 0 Then
             For intIndex = 0 To tblData.Rows.Count - 1
                 ReDim Preserve strSep(intIndex)

@@ -27,7 +27,7 @@ Public Class frmLogin
 
         Try
             'データベースインスタンスの生成
-            f_objSQLite = New ZenvaVex.Database.conSQLite(f_strFileName, "SQLITE_PASSWORD_PLACEHOLDER", True)
+            f_objSQLite = New ZenvaVex.DataBase.conSQLite(f_strFileName, "SQLITE_PASSWORD_PLACEHOLDER", True)
 
             '接続情報テーブルから抽出を行う
             Dim dtbCONNECTION As DataTable

@@ -9,7 +9,7 @@ Module m_basCommon
     ''' </summary>
     Friend f_strFileName As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location) & "\OdbcController.db"
     'データベースインスタンスの生成
-    Friend f_objSQLite As ZenvaVex.Database.conSQLite
+    Friend f_objSQLite As ZenvaVex.DataBase.conSQLite
     '接続文字列名
     Friend f_strConnectionName As String
     '接続情報の説明
