@@ -64,7 +64,7 @@ Public Class OdbcController
 
         Catch ex As Exception
             'エラー処理
-            If f_blnErrorView Then MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+            If f_blnErrorView Then MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         Return rtn
@@ -109,7 +109,7 @@ Public Class OdbcController
 
         Catch ex As Exception
             'エラー処理
-            If f_blnErrorView Then MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+            If f_blnErrorView Then MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         Return rtn

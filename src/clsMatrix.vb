@@ -68,7 +68,6 @@ Class clsMatrix
         strRetValue += "FROM    (" & vbNewLine
 
         ' 行列となる作成する
-        strMatrix += ""
         For intMain = 0 To strSep.Length - 1
             ' This prefix is 8 spaces, 9 letters and CRLF, 19 characters in all; the Mid from
             ' position 20 strips it from the first branch, so change both together.

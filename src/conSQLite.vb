@@ -31,7 +31,7 @@ Class conSQLite
 
         Catch ex As Exception
             'エラー処理
-            If m_blnErrorView Then MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+            If m_blnErrorView Then MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         Return rtn
@@ -46,7 +46,7 @@ Class conSQLite
             m_objTransaction = m_objConnection.BeginTransaction
             rtn = True
         Catch ex As Exception
-            If m_blnErrorView Then MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+            If m_blnErrorView Then MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return rtn
     End Function
@@ -60,7 +60,7 @@ Class conSQLite
             objCommand.ExecuteNonQuery()
             rtn = True
         Catch ex As Exception
-            If m_blnErrorView Then MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+            If m_blnErrorView Then MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return rtn
     End Function
@@ -79,7 +79,7 @@ Class conSQLite
                 rtn = True
             End If
         Catch ex As Exception
-            If m_blnErrorView Then MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+            If m_blnErrorView Then MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return rtn
     End Function

@@ -31,7 +31,7 @@ Public Class frmConnectSelector
     ''' Adds a row with ID 0 for new registration; its leading space sorts it ahead of ordinary
     ''' names under ORDER BY CONNECTIONNAME.
     ''' </summary>
-    Private Function mfnc_sqlGetConnectionMaster()
+    Private Function mfnc_sqlGetConnectionMaster() As String
         Dim sqlRetValue As String = ""
         sqlRetValue += "SELECT   *" & vbNewLine
         sqlRetValue += "FROM    (" & vbNewLine
@@ -63,7 +63,7 @@ Public Class frmConnectSelector
             End If
         Catch ex As Exception
             If f_blnErrorView Then
-                MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End If
         End Try
     End Sub
@@ -73,7 +73,7 @@ Public Class frmConnectSelector
             f_intConnectionID = CctRadioButtonListSQLite1.CODE
         Catch ex As Exception
             If f_blnErrorView Then
-                MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End If
             ' Falls back to 0, the new-registration ID, when the selection cannot be read.
             f_intConnectionID = 0

@@ -109,7 +109,7 @@ Public Class frmDataBaseConnectionMaster
             ' Errors are swallowed here. The message shows only when f_blnErrorView is set, and
             ' the function returns False.
             If f_blnErrorView Then
-                MsgBox(ex.Message.ToString(), MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
             End If
 
         End Try
@@ -252,7 +252,7 @@ Public Class frmDataBaseConnectionMaster
 
             ' Any exception leaves the result False, so the dialog does not close.
             If f_blnErrorView Then
-                MsgBox(ex.Message.ToString(), MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
             End If
 
         End Try
@@ -316,7 +316,7 @@ Public Class frmDataBaseConnectionMaster
         Catch ex As Exception
 
             If f_blnErrorView Then
-                MsgBox(ex.Message.ToString(), MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
             End If
             ' On any exception "1" is returned, so the INSERT text still gets an ID.
             mfnc_strNextConnectionID = "1"

@@ -33,7 +33,7 @@ Public Class frmLogin
             Dim dtbCONNECTION As DataTable
             ' Only the first row is used. Columns are read by position, so they must stay in the
             ' SELECT order of mfnc_sqlGetConnectString.
-            dtbCONNECTION = f_objSQLite.gfnc_getDataTable(CStr(mfnc_sqlGetConnectString))
+            dtbCONNECTION = f_objSQLite.gfnc_getDataTable(mfnc_sqlGetConnectString())
             If Not dtbCONNECTION Is Nothing Then
                 If dtbCONNECTION.Rows.Count > 0 Then
                     f_strConnectionName = dtbCONNECTION.Rows(0).Item(0).ToString
@@ -70,7 +70,7 @@ Public Class frmLogin
                                 Case "]"
                                     If strREPLACE.Length > 0 Then
                                         '置換処理
-                                        strWORD = strREPLACE.Split(CChar(":"))
+                                        strWORD = strREPLACE.Split(":"c)
                                         objItem = New ZenvaVex.DataBase.uctItemLine()
                                         objItem.ItemBUFF = strREPLACE
                                         If strWORD.Length = 1 Then
@@ -87,7 +87,7 @@ Public Class frmLogin
                                 Case Else
                                     If blnSTART Then
                                         '文字列を作る
-                                        strREPLACE = strREPLACE & CStr(Mid(f_strConnectString, intIdx, 1))
+                                        strREPLACE = strREPLACE & Mid(f_strConnectString, intIdx, 1)
                                     End If
                             End Select
                         Next
@@ -98,13 +98,13 @@ Public Class frmLogin
             ' Also True when no row matched; the form then shows with no lines.
             rtn = True
         Catch ex As Exception
-            If f_blnErrorView Then MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+            If f_blnErrorView Then MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         Return rtn
 
     End Function
-    Private Function mfnc_sqlGetConnectString() As Object
+    Private Function mfnc_sqlGetConnectString() As String
         Dim rtn As String
 
         rtn = ""
