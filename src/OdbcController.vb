@@ -43,16 +43,7 @@ Public Class OdbcController
             Dim odaSELECT As New System.Data.Odbc.OdbcDataAdapter
             Dim odcSELECT_CMD As New System.Data.Odbc.OdbcCommand
 
-            ' Outside a transaction each query closes the last connection and opens a new one,
-            ' left open because transactions and gnfc_blnExecute reuse it. A query must
-            ' therefore run before a transaction can begin; within one, queries run on its
-            ' connection.
-            If m_objTransaction Is Nothing Then
-                If Not m_objConnection Is Nothing Then m_objConnection.Close()
-                m_objConnection = New System.Data.Odbc.OdbcConnection
-                m_objConnection.ConnectionString = f_strConnectString
-                m_objConnection.Open()
-            End If
+            Call msub_OpenConnection()
             odcSELECT_CMD.Connection = m_objConnection
             odcSELECT_CMD.Transaction = m_objTransaction
             odcSELECT_CMD.CommandText = strSQL
@@ -92,12 +83,7 @@ Public Class OdbcController
             Dim odaMATRIX As New System.Data.Odbc.OdbcDataAdapter
             Dim odcSELECT_CMD As New System.Data.Odbc.OdbcCommand
 
-            If m_objTransaction Is Nothing Then
-                If Not m_objConnection Is Nothing Then m_objConnection.Close()
-                m_objConnection = New System.Data.Odbc.OdbcConnection
-                m_objConnection.ConnectionString = f_strConnectString
-                m_objConnection.Open()
-            End If
+            Call msub_OpenConnection()
             odcSELECT_CMD.Connection = m_objConnection
             odcSELECT_CMD.Transaction = m_objTransaction
             odcSELECT_CMD.CommandText = objMatrixSQL.gfnc_strMatrixSQL
@@ -115,6 +101,20 @@ Public Class OdbcController
         Return rtn
 
     End Function
+
+    '関数名:msub_OpenConnection
+    '機能　:クエリ用の接続を開く
+    Private Sub msub_OpenConnection()
+        ' Outside a transaction each query closes the last connection and opens a new one, left
+        ' open because transactions and gnfc_blnExecute reuse it. A query must therefore run
+        ' before a transaction can begin; within one, queries run on its connection.
+        If m_objTransaction Is Nothing Then
+            If Not m_objConnection Is Nothing Then m_objConnection.Close()
+            m_objConnection = New System.Data.Odbc.OdbcConnection
+            m_objConnection.ConnectionString = f_strConnectString
+            m_objConnection.Open()
+        End If
+    End Sub
 
     '関数名:gfnc_blnBeginTransaction
     '機能　:DBのTransactionを開始する
